@@ -17,18 +17,18 @@ Public Class UpgradeToolsTests
 
         Dim Free As New TcpListener(IPAddress.Loopback, 0)
         Free.Start()
-        Dim Url = "http://127.0.0.1:" & CType(Free.LocalEndpoint, IPEndPoint).Port & "/update.bin"
+        Dim Prefix = "http://127.0.0.1:" & CType(Free.LocalEndpoint, IPEndPoint).Port & "/"
         Free.Stop()
 
         Using Listener As New HttpListener()
-            Listener.Prefixes.Add(Url.Replace("update.bin", ""))
+            Listener.Prefixes.Add(Prefix)
             Listener.Start()
             Dim Server = Task.Run(Sub()
                                       Dim Context = Listener.GetContext()
                                       Context.Response.OutputStream.Write(Body, 0, Body.Length)
                                       Context.Response.Close()
                                   End Sub)
-            Assert.True(New UpgradeTools().Download(Url, FileName))
+            Assert.True(New UpgradeTools().Download(Prefix & "update.bin", FileName))
             Server.Wait()
         End Using
 
