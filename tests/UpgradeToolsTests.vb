@@ -39,9 +39,28 @@ Public Class UpgradeToolsTests
         Registry.CurrentUser.DeleteSubKey("Normevia")
     End Sub
 
-    ' A refused connection shows the error box; once it is closed, Download returns False.
-    <Fact>
-    Public Sub DownloadShowsTheBoxAndReturnsFalseOnAFailure()
+    ' A refused connection, or one reset halfway through the file, shows the error box; once it is closed,
+    ' Download returns False.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub DownloadShowsTheBoxAndReturnsFalseOnAFailure(ByVal Reset As Boolean)
+        Dim Url = "http://127.0.0.1:1/update.bin"
+        If Reset Then
+            Dim Server As New TcpListener(IPAddress.Loopback, 0)
+            Server.Start()
+            Url = "http://127.0.0.1:" & CType(Server.LocalEndpoint, IPEndPoint).Port & "/update.bin"
+            Task.Run(Sub()
+                         Dim Client = Server.AcceptSocket()
+                         Client.Receive(New Byte(8191) {})
+                         Client.Send(Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 100000" &
+                                                                  vbCrLf & vbCrLf & New String("x"c, 10000)))
+                         Threading.Thread.Sleep(500)
+                         Client.LingerState = New LingerOption(True, 0)
+                         Client.Close()
+                         Server.Stop()
+                     End Sub)
+        End If
         Dim Closer = Task.Run(Function()
                                   For Tries = 1 To 300
                                       Threading.Thread.Sleep(100)
@@ -54,7 +73,7 @@ Public Class UpgradeToolsTests
                                   Next
                                   Return False
                               End Function)
-        Assert.False(New UpgradeTools().Download("http://127.0.0.1:1/update.bin", Path.GetTempFileName()))
+        Assert.False(New UpgradeTools().Download(Url, Path.GetTempFileName()))
         Assert.True(Closer.Result)
     End Sub
 

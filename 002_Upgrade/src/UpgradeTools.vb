@@ -7,12 +7,18 @@ Imports System.Threading
 Public Class UpgradeTools
 
     Private ev As New AutoResetEvent(False)
+    Private failure As Exception
 
 #Region "Downloading a File"
     Private Sub GotData(ByVal ar As IAsyncResult)
 
         Dim state As State = CType(ar.AsyncState, State)
-        Dim bytes As Integer = state.InputStream.EndRead(ar)
+        Dim bytes As Integer
+        Try
+            bytes = state.InputStream.EndRead(ar)
+        Catch ex As Exception
+            failure = ex
+        End Try
 
         If bytes > 0 Then
             state.OutputStream.Write(state.Data, 0, bytes)
@@ -39,8 +45,9 @@ Public Class UpgradeTools
         Dir = CType(Registry.GetValue("HKEY_CURRENT_USER\Normevia", "ApplicationInstallPath", ""), String)
         Dir &= "\InstallFiles\"
 
+        Dim state1 As New State()
+        failure = Nothing
         Try
-            Dim state1 As New State()
 
 
             If Not (File.Exists(FileName)) Then
@@ -59,6 +66,7 @@ Public Class UpgradeTools
             state1.InputStream.BeginRead(state1.Data, 0, state1.Data.Length, AddressOf GotData, state1)
 
             ev.WaitOne()
+            If Not failure Is Nothing Then Throw failure
 
         Catch ex As UnauthorizedAccessException
             MsgBox("Access is denied. Unable to download the new version to your hard drive.", MsgBoxStyle.Information)
@@ -66,6 +74,8 @@ Public Class UpgradeTools
         Catch ex As Exception
             MsgBox("An error occurred downloading the latest update. " & ex.Message, MsgBoxStyle.Information)
             Return False
+        Finally
+            If Not state1.OutputStream Is Nothing Then state1.OutputStream.Close()
         End Try
 
         Return True
