@@ -45,7 +45,7 @@ Public Class UpgradeTools
         Dir = CType(Registry.GetValue("HKEY_CURRENT_USER\Normevia", "ApplicationInstallPath", ""), String)
         Dir &= "\InstallFiles\"
 
-        Dim state1 As New State()
+        Dim state As New State()
         failure = Nothing
         Try
 
@@ -55,15 +55,15 @@ Public Class UpgradeTools
                     Directory.CreateDirectory(Dir)
                 End If
             End If
-            state1.OutputStream = New FileStream(FileName, FileMode.Create)
+            state.OutputStream = New FileStream(FileName, FileMode.Create)
             Dim ReqURL As String = Url & "?" & FormatDateTime(Now, DateFormat.LongTime)
             Dim Req = CType(WebRequest.Create(ReqURL), HttpWebRequest)
             DefaultCred.Credentials = CredentialCache.DefaultCredentials
 
             Req.Method = "GET"
-            state1.Response = CType(Req.GetResponse(), HttpWebResponse)
-            state1.InputStream = state1.Response.GetResponseStream
-            state1.InputStream.BeginRead(state1.Data, 0, state1.Data.Length, AddressOf GotData, state1)
+            state.Response = CType(Req.GetResponse(), HttpWebResponse)
+            state.InputStream = state.Response.GetResponseStream
+            state.InputStream.BeginRead(state.Data, 0, state.Data.Length, AddressOf GotData, state)
 
             ev.WaitOne()
             If Not failure Is Nothing Then Throw failure
@@ -75,7 +75,7 @@ Public Class UpgradeTools
             MsgBox("An error occurred downloading the latest update. " & ex.Message, MsgBoxStyle.Information)
             Return False
         Finally
-            If Not state1.OutputStream Is Nothing Then state1.OutputStream.Close()
+            If Not state.OutputStream Is Nothing Then state.OutputStream.Close()
         End Try
 
         Return True
